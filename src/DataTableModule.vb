@@ -5,7 +5,8 @@ Module DataTableModule
     Public Sub InitializeKamerData()
         ' Later calls keep the existing table unchanged.
         If KamerData Is Nothing Then
-            KamerData = New DataTable("KamerData")
+            ' Built locally; the shared table is set only once it is complete.
+            Dim KamerData As New DataTable("KamerData")
 
             ' Split the CSV data into lines
             Dim lines As String() = CsvData.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
@@ -43,6 +44,7 @@ Module DataTableModule
                     KamerData.Rows.Add(row)
                 End If
             Next
+            DataTableModule.KamerData = KamerData
         End If
     End Sub
 

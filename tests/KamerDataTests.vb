@@ -27,6 +27,7 @@ Public Class KamerDataTests
     <Fact> Sub InitializeKamerDataThrowsWithoutLines()
         CsvData = Environment.NewLine
         Assert.Equal("MKW-Geen regels gevonden in CsvData.", Assert.Throws(Of Exception)(AddressOf InitializeKamerData).Message)
+        Assert.Null(KamerData)
     End Sub
 
     <Fact> Sub LaterCallKeepsTheTable()
